@@ -27,7 +27,7 @@ Namespace Classes
                     For Each archiveName As String In archives
                         ' Archives unpack into the folder that holds them. For example,
                         ' C:\dl\Show\a.rar unpacks into C:\dl\Show.
-                        Dim downloadName As String = archiveName.Substring(0, archiveName.LastIndexOf("\"))
+                        Dim downloadName As String = Path.GetDirectoryName(archiveName)
                         m_archiveHandler.ExractArchive(archiveName, downloadName)
                     Next
                 Next
@@ -43,7 +43,7 @@ Namespace Classes
                 End If
 
                 For Each filePath As String In files
-                    Dim fileName As String = filePath.Substring(filePath.LastIndexOf("\") + 1)
+                    Dim fileName As String = Path.GetFileName(filePath)
                     Dim matchingScanRule As ScanRule = GetMatchingScanRule(fileName)
 
                     If matchingScanRule IsNot Nothing Then

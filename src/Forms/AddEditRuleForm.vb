@@ -68,10 +68,10 @@ Public Class AddEditRuleForm
 
     Private Function ImplodeScanPhrases(ByVal scanPhrases As String) As String
         Dim phrases() As String, result As String = String.Empty
-        ' vbCrLf converts to its first character here, so this splits on CR only and each later
-        ' piece keeps a leading LF; the Replace calls below strip it. Blank lines are skipped, and
+        ' Lines end in LF alone under Mono and in CrLf elsewhere, so this splits on LF and the
+        ' Replace calls below strip a CR left at a line's end. Blank lines are skipped, and
         ' kept phrases are joined with commas untrimmed, e.g. "a" CrLf "b" CrLf CrLf gives "a,b".
-        phrases = scanPhrases.Split(vbCrLf)
+        phrases = scanPhrases.Split(vbLf)
 
         For Each phrase In phrases
             If (Not String.IsNullOrEmpty(phrase.Trim())) Then

@@ -22,6 +22,10 @@ Public Class MainForm
 
     Public Sub New()
 
+        ' Under Mono, setting up the frequency box's mask raises its changed handler with the prompt
+        ' text, which would overwrite the stored value, so it is read first.
+        Dim scanFrequency As String = Config.ScanFrequency
+
         ' This call is required by the designer.
         InitializeComponent()
 
@@ -39,7 +43,7 @@ Public Class MainForm
         Me.TextBoxUnknown.Text = Config.Unknown
         ' Setting these controls fires their changed handlers, which write the same values
         ' straight back to Config.
-        Me.MaskedTextBoxScanFrequency.Text = Config.ScanFrequency
+        Me.MaskedTextBoxScanFrequency.Text = scanFrequency
         Me.CheckBoxScanSubFolders.Checked = Config.ScanSubFolders
         Me.TextBoxFormats.Text = Config.MediaFormats
         ' CheckedChanged fires here only when the stored value is True, so the archive formats box
@@ -281,6 +285,14 @@ Public Class MainForm
 
         If Not String.IsNullOrEmpty(Me.TextBoxDestination.Text) Then
             Config.Destination = Me.TextBoxDestination.Text
+        End If
+
+    End Sub
+
+    Private Sub TextBoxUnknown_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxUnknown.TextChanged
+
+        If Not String.IsNullOrEmpty(Me.TextBoxUnknown.Text) Then
+            Config.Unknown = Me.TextBoxUnknown.Text
         End If
 
     End Sub

@@ -39,6 +39,102 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property Source() As String
+            Get
+                Return CType(Me("Source"),String)
+            End Get
+            Set
+                Me("Source") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property Destination() As String
+            Get
+                Return CType(Me("Destination"),String)
+            End Get
+            Set
+                Me("Destination") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public Property Unknown() As String
+            Get
+                Return CType(Me("Unknown"),String)
+            End Get
+            Set
+                Me("Unknown") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("60")>  _
+        Public Property ScanFrequency() As String
+            Get
+                Return CType(Me("ScanFrequency"),String)
+            End Get
+            Set
+                Me("ScanFrequency") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ScanSubFolders() As Boolean
+            Get
+                Return CType(Me("ScanSubFolders"),Boolean)
+            End Get
+            Set
+                Me("ScanSubFolders") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("avi,mkv,mp4")>  _
+        Public Property MediaFormats() As String
+            Get
+                Return CType(Me("MediaFormats"),String)
+            End Get
+            Set
+                Me("MediaFormats") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
+        Public Property ExtractFromArchives() As Boolean
+            Get
+                Return CType(Me("ExtractFromArchives"),Boolean)
+            End Get
+            Set
+                Me("ExtractFromArchives") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("rar,zip")>  _
+        Public Property ArchiveFormats() As String
+            Get
+                Return CType(Me("ArchiveFormats"),String)
+            End Get
+            Set
+                Me("ArchiveFormats") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
