@@ -3,6 +3,36 @@ Public Class FormTests
         Return form.Controls.Find(name, True)(0)
     End Function
 
+    ' With no window manager under Xvfb, a restored window raises no SizeChanged by itself.
+    Private Class RestoredByWindowManager
+        Inherits Form
+
+        Public Sub Restore()
+            WindowState = FormWindowState.Normal
+            OnSizeChanged(EventArgs.Empty)
+        End Sub
+    End Class
+
+    ' Clicks the button and closes the message box that the click shows, returning its caption.
+    Private Shared Function MessageShownBy(ByVal button As Button) As String
+        Dim caption As String = Nothing
+        Dim closer As New Timer With {.Interval = 100}
+        AddHandler closer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms
+                                        If open.Modal Then
+                                            caption = open.Text
+                                            closer.Stop()
+                                            open.Close()
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+        closer.Start()
+        button.PerformClick()
+        closer.Dispose()
+        Return caption
+    End Function
+
     <Fact>
     Public Sub MainWindowShowsConfigValues()
         Config.Source = "/data/in"
@@ -53,6 +83,11 @@ Public Class FormTests
             Find(form, "ButtonStop").PerformClick()
             Assert.Equal("Scanning stopped by user", log.Items(log.Items.Count - 1).SubItems(1).Text)
             Assert.True(Find(form, "TextBoxFormats").Enabled)
+
+            Find(form, "MaskedTextBoxScanFrequency").Text = "0"
+            Assert.Equal("Error", MessageShownBy(Find(form, "ButtonStart")))
+            Assert.True(Find(form, "ButtonStart").Enabled)
+            Assert.Equal("Scanning stopped by user", log.Items(log.Items.Count - 1).SubItems(1).Text)
         End Using
     End Sub
 
@@ -70,6 +105,16 @@ Public Class FormTests
             Assert.True(form.ShowInTaskbar)
             Assert.False(tray.TrayIconVisible)
             Assert.Equal(FormWindowState.Normal, form.WindowState)
+        End Using
+
+        ' Restored without the tray icon, as from a window switch
+        Using form As New RestoredByWindowManager
+            Dim tray As New TrayMinimizer(form, "tray")
+            form.WindowState = FormWindowState.Minimized
+            form.Show()
+            form.Restore()
+            Assert.True(form.ShowInTaskbar)
+            Assert.False(tray.TrayIconVisible)
         End Using
     End Sub
 
@@ -94,6 +139,11 @@ Public Class FormTests
         Using form As New Forms.ScanningRulesForm
             form.Show()
             Dim list As ListView = Find(form, "ListViewScanningRules")
+            list.Items(0).Text = "B"
+            Assert.Equal("Error", MessageShownBy(Find(form, "ButtonSave")))
+            Assert.True(form.Visible)
+            Assert.Equal({"B", "A"}, ScanningRules.LoadedList.Keys)
+
             list.Items(0).Text = "C"
             Find(form, "ButtonSave").PerformClick()
         End Using

@@ -20,6 +20,7 @@ Public Class ScannerTests
         rules.Add("Show", New ScanRule("Show", "show,720p", "1080p", "TV", "Show S[ss]E[ee]"))
         rules.Add("Series", New ScanRule("Series", "series", "", "Series", "Series Season [s] Episode [e]"))
         rules.Add("Film", New ScanRule("Film", "film", "", "Films", ""))
+        rules.Add("Upper", New ScanRule("Upper", "upper", "", "Upper", "Upper [S]x[EE]"))
         ScanningRules.Save(rules)
 
         AddHandler m_scanner.ActivityNotify, Sub(activity, isError) m_notes.Add(If(isError, "E ", "  ") & activity)
@@ -46,15 +47,31 @@ Public Class ScannerTests
         Source("Series.S02E09.avi")
         Source("a film.avi")
         Source("The.Show.S01E06.720p.1080p.mkv")
+        Source("Upper.S03E04.mkv")
 
         m_scanner.Scan()
+
+        Assert.True(IO.File.Exists(Destination("Upper", "Upper 3x04.mkv")))
 
         Assert.True(IO.File.Exists(Destination("TV", "Show S01E05.mkv")))
         Assert.True(IO.File.Exists(Destination("Series", "Series Season 2 Episode 9.avi")))
         Assert.True(IO.File.Exists(Destination("Films", "a film.avi")))
         Assert.True(IO.File.Exists(Path.Combine(Config.Unknown, "The.Show.S01E06.720p.1080p.mkv")))
         Assert.Empty(Directory.GetFiles(Config.Source))
-        Assert.Equal(4, m_notes.Count)
+        Assert.Equal(5, m_notes.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AnUnmatchedFileThatCannotMoveLeavesTheScanGoing()
+        IO.File.WriteAllText(Path.Combine(Config.Unknown, "junk.mkv"), "old")
+        Dim junk As String = Source("junk.mkv")
+        Source("a film.avi")
+
+        m_scanner.Scan()
+
+        Assert.True(IO.File.Exists(junk))
+        Assert.True(IO.File.Exists(Destination("Films", "a film.avi")))
+        Assert.StartsWith("  Cannot move", m_notes(0))
     End Sub
 
     <Fact>

@@ -35,7 +35,7 @@ Namespace Classes
             ' text. For example, "9" sorts before "10" as numbers but after it as text.
             If m_SortOrder = SortOrder.Ascending Then
                 If IsNumeric(string_x) And IsNumeric(string_y) Then
-                    Return Val(string_x).CompareTo(Val(string_y))
+                    Return CDbl(string_x).CompareTo(CDbl(string_y))
                 ElseIf IsDate(string_x) And IsDate(string_y) Then
                     Return Date.Parse(string_x).CompareTo(Date.Parse(string_y))
                 Else
@@ -43,7 +43,7 @@ Namespace Classes
                 End If
             Else
                 If IsNumeric(string_x) And IsNumeric(string_y) Then
-                    Return Val(string_y).CompareTo(Val(string_x))
+                    Return CDbl(string_y).CompareTo(CDbl(string_x))
                 ElseIf IsDate(string_x) And IsDate(string_y) Then
                     Return Date.Parse(string_y).CompareTo(Date.Parse(string_x))
                 Else

@@ -74,8 +74,14 @@ Namespace Classes
                         ' move files that don't have a matching scan rule to the Unknown sub-folder
                         If Not String.IsNullOrEmpty(Config.Unknown) Then
                             Dim unknownDestination As String = String.Format("{0}\{1}", Config.Unknown, fileName)
-                            File.Move(filePath, unknownDestination)
-                            RaiseEvent ActivityNotify(String.Format("'{0}' successfully moved to '{1}'.", filePath, Config.Unknown), False)
+                            Try
+                                File.Move(filePath, unknownDestination)
+                                RaiseEvent ActivityNotify(String.Format("'{0}' successfully moved to '{1}'.", filePath, Config.Unknown), False)
+                            Catch ex As IOException
+                                RaiseEvent ActivityNotify(String.Format("Cannot move '{0}' to the unknown folder. {1}", filePath, ex.Message), False)
+                            Catch ex As Exception
+                                RaiseEvent ActivityNotify(String.Format("ERROR: Exception occurred when trying to move '{0}'. {1}", filePath, ex.ToString), True)
+                            End Try
                         Else
                             RaiseEvent ActivityNotify(String.Format("ERROR: Could not determine destination sub-folder for '{0}'. Check the rule for this download.", filePath), True)
                         End If
@@ -150,18 +156,18 @@ Namespace Classes
 
                     If Regex.Match(customFileNamePattern, "\[s\]", RegexOptions.IgnoreCase).Success Then
                         seasonReplaced = Convert.ToInt16(season).ToString
-                        newFileName = newFileName.Replace("[s]", seasonReplaced)
+                        newFileName = Regex.Replace(newFileName, "\[s\]", seasonReplaced, RegexOptions.IgnoreCase)
                     ElseIf Regex.Match(customFileNamePattern, "\[ss\]", RegexOptions.IgnoreCase).Success Then
                         seasonReplaced = season
-                        newFileName = newFileName.Replace("[ss]", seasonReplaced)
+                        newFileName = Regex.Replace(newFileName, "\[ss\]", seasonReplaced, RegexOptions.IgnoreCase)
                     End If
 
                     If Regex.Match(customFileNamePattern, "\[e\]", RegexOptions.IgnoreCase).Success Then
                         episodeReplaced = Convert.ToInt16(episode).ToString
-                        newFileName = newFileName.Replace("[e]", episodeReplaced)
+                        newFileName = Regex.Replace(newFileName, "\[e\]", episodeReplaced, RegexOptions.IgnoreCase)
                     ElseIf Regex.Match(customFileNamePattern, "\[ee\]", RegexOptions.IgnoreCase).Success Then
                         episodeReplaced = episode
-                        newFileName = newFileName.Replace("[ee]", episodeReplaced)
+                        newFileName = Regex.Replace(newFileName, "\[ee\]", episodeReplaced, RegexOptions.IgnoreCase)
                     End If
 
                     ' add file extension and save the renamed file

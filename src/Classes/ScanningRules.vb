@@ -72,10 +72,9 @@ Namespace Classes
         End Sub
 
         Private Shared Function GetSettingsLocation() As String
-            ' The replace covers a root folder, where the directory already ends in a backslash.
-            ' For example, "C:\" plus "\ScanningRules.xml" would otherwise give
-            ' "C:\\ScanningRules.xml".
-            Return (Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location) & "\ScanningRules.xml").Replace("\\", "\")
+            ' Path.Combine adds no second backslash after a root folder such as "C:\", and keeps the
+            ' leading "\\" of a network path.
+            Return Path.Combine(Path.GetDirectoryName(Assembly.GetExecutingAssembly.Location), "ScanningRules.xml")
         End Function
 
         ''' <summary>

@@ -76,11 +76,15 @@ Namespace Classes
         ' Executes behavior for the tray icon when the main window is minimized.
         Private Sub Execute(ByVal sender As Object, ByVal e As EventArgs)
             ' m_visible keeps repeated SizeChanged events while minimized from hiding the form
-            ' again. Restore re-arms it.
+            ' again. Restore, or the form leaving the minimized state any other way, re-arms it.
             If m_visible And m_mainForm.WindowState = FormWindowState.Minimized Then
                 m_visible = False
                 m_mainForm.ShowInTaskbar = False
                 m_trayIcon.Visible = True
+            ElseIf Not m_visible And m_mainForm.WindowState <> FormWindowState.Minimized Then
+                m_mainForm.ShowInTaskbar = True
+                m_visible = True
+                m_trayIcon.Visible = False
             End If
         End Sub
 #End Region

@@ -230,6 +230,12 @@ Public Class MainForm
             Exit Sub
         End If
 
+        ' Check frequency is above zero, as the timer refuses a zero interval
+        If Val(Me.MaskedTextBoxScanFrequency.Text) = 0 Then
+            MessageBox.Show("The 'Scan frequency' value must be greater than zero. Scanning cannot be started.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
         ' Check formats have been specified
         If String.IsNullOrEmpty(Me.TextBoxFormats.Text) Then
             MessageBox.Show("The 'Formats' value has not been specified. Scanning cannot be started.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -259,6 +265,7 @@ Public Class MainForm
 
         Dim dlg As New ScanningRulesForm
         dlg.ShowDialog(Me)
+        dlg.Dispose()
 
     End Sub
 

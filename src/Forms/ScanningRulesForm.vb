@@ -180,8 +180,12 @@ Public Class ScanningRulesForm
         For Each item As ListViewItem In Me.ListViewScanningRules.Items
             ' Argument order must match the sub item order set in AddItemToListView.
             Dim scanRule As New ScanRule(item.Text, item.SubItems(1).Text, item.SubItems(2).Text, item.SubItems(3).Text, item.SubItems(4).Text)
-            ' Rows are keyed by name, so two rules with the same name make Add throw before
+            ' Rows are keyed by name, so two rules with the same name are refused before
             ' ScanningRules.Save runs, and the form stays open.
+            If rulesDictionary.ContainsKey(item.Text) Then
+                MessageBox.Show(String.Format("More than one rule is named '{0}'. Rename one of them before saving.", item.Text), "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
             rulesDictionary.Add(item.Text, scanRule)
         Next
 
