@@ -14,8 +14,8 @@ Public Class ScanningRulesForm
         Dim item As New ListViewItem
 
         item.Text = scanRule.Name
-        ' Sub items must stay in the COL_ order, because edit and save read them back by index 1
-        ' to 4.
+        ' Sub items must stay in the COL_ order, because edit and save read them back by these
+        ' indexes.
         item.SubItems.Add(scanRule.ScanPhrasesAsString)
         item.SubItems.Add(scanRule.Exception)
         item.SubItems.Add(scanRule.DestinationSubFolder)
@@ -27,23 +27,23 @@ Public Class ScanningRulesForm
     Private Sub EditSelectedListViewItem()
         If Me.ListViewScanningRules.SelectedItems.Count > 0 Then
             Dim item As ListViewItem = Me.ListViewScanningRules.SelectedItems(0)
-            Dim form As New Forms.AddEditRuleForm(item.Text, item.SubItems(1).Text, item.SubItems(2).Text, item.SubItems(3).Text, item.SubItems(4).Text)
+            Dim form As New Forms.AddEditRuleForm(item.Text, item.SubItems(COL_SCAN_PHRASE).Text, item.SubItems(COL_EXCEPTION).Text, item.SubItems(COL_DEST_FOLDER).Text, item.SubItems(COL_CUSTOM_FILENAME_PATTERN).Text)
             form.ShowDialog(Me)
 
             ' The row changes only when the dialog returns a rule; otherwise it stays as it was.
             If Not form.ChangedScanRule Is Nothing Then
                 Me.ListViewScanningRules.SelectedItems(0).Text = form.ChangedScanRule.Name
-                Me.ListViewScanningRules.SelectedItems(0).SubItems(1).Text = _
+                Me.ListViewScanningRules.SelectedItems(0).SubItems(COL_SCAN_PHRASE).Text = _
                     form.ChangedScanRule.ScanPhrasesAsString
-                Me.ListViewScanningRules.SelectedItems(0).SubItems(2).Text = form.ChangedScanRule.Exception
-                Me.ListViewScanningRules.SelectedItems(0).SubItems(3).Text = form.ChangedScanRule.DestinationSubFolder
-                Me.ListViewScanningRules.SelectedItems(0).SubItems(4).Text = form.ChangedScanRule.CustomFileNamePattern
+                Me.ListViewScanningRules.SelectedItems(0).SubItems(COL_EXCEPTION).Text = form.ChangedScanRule.Exception
+                Me.ListViewScanningRules.SelectedItems(0).SubItems(COL_DEST_FOLDER).Text = form.ChangedScanRule.DestinationSubFolder
+                Me.ListViewScanningRules.SelectedItems(0).SubItems(COL_CUSTOM_FILENAME_PATTERN).Text = form.ChangedScanRule.CustomFileNamePattern
             End If
         End If
     End Sub
 
     Private Sub InitialSortListView()
-        Me.ListViewScanningRules.ListViewItemSorter = New ListViewComparer(0, SortOrder.Ascending)
+        Me.ListViewScanningRules.ListViewItemSorter = New ListViewComparer(COL_NAME, SortOrder.Ascending)
         Me.ListViewScanningRules.Sort()
     End Sub
 
@@ -179,7 +179,7 @@ Public Class ScanningRulesForm
 
         For Each item As ListViewItem In Me.ListViewScanningRules.Items
             ' Argument order must match the sub item order set in AddItemToListView.
-            Dim scanRule As New ScanRule(item.Text, item.SubItems(1).Text, item.SubItems(2).Text, item.SubItems(3).Text, item.SubItems(4).Text)
+            Dim scanRule As New ScanRule(item.Text, item.SubItems(COL_SCAN_PHRASE).Text, item.SubItems(COL_EXCEPTION).Text, item.SubItems(COL_DEST_FOLDER).Text, item.SubItems(COL_CUSTOM_FILENAME_PATTERN).Text)
             ' Rows are keyed by name, so two rules with the same name are refused before
             ' ScanningRules.Save runs, and the form stays open.
             If rulesDictionary.ContainsKey(item.Text) Then
