@@ -10,7 +10,7 @@ Namespace Classes
         ''' </summary>
         Public m_restoreWindowState As FormWindowState = FormWindowState.Normal
         Private WithEvents m_trayIcon As New NotifyIcon()
-        Private WithEvents m_mainForm As New Form()
+        Private WithEvents m_mainForm As Form
         Private m_visible As Boolean = True
 
         Public Sub New(ByVal mainForm As Form, Optional ByVal iconText As String = "", Optional ByVal icon As Icon = Nothing)
